@@ -9,7 +9,7 @@ Public Class MainFormTests
     <Fact>
     Public Sub StartListsEachRulesFileByName()
         Using oForm As MainForm = ShowMainForm()
-            Dim sExpected = Directory.GetFiles(Application.StartupPath, "*.rules").Select(Function(f) Path.GetFileNameWithoutExtension(f))
+            Dim sExpected = Directory.GetFiles(Application.StartupPath, "*.rules").Select(Function(f) Path.GetFileNameWithoutExtension(f)).ToArray()
             Assert.Contains("Fruity", sExpected)
             Assert.Equal(sExpected, oForm.cboRuleset.Items.Cast(Of String)())
         End Using
