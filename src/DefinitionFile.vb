@@ -15,9 +15,10 @@ Public Class DefinitionFile
     Public Function ReadRulefile(ByVal Filename As String) As Boolean
         ' Lines starting with ";" are skipped, keywords are matched by line prefix, and the value
         ' is the text after the first "=". Returns False after showing the error.
+        Dim fs As FileStream = Nothing
         Try
             ' read the rulefile
-            Dim fs As New FileStream(Filename, FileMode.Open, FileAccess.Read)
+            fs = New FileStream(Filename, FileMode.Open, FileAccess.Read)
             Dim sLine As String
 
             Dim sr As New StreamReader(fs)
@@ -69,6 +70,7 @@ Public Class DefinitionFile
 
             Return True
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
             MessageBox.Show(String.Format("{0}", ex.Message), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning, _
                             MessageBoxDefaultButton.Button1, 0)
             Return False
@@ -90,8 +92,8 @@ Public Class DefinitionFile
             Dim oRule As Rule
             Dim oFormatArgs() As String
 
-            ' break the name into parts separated by spaces
-            sNames = Name.ToLower().Trim().Split(New Char() {" "c})
+            ' break the name into parts separated by spaces; repeated spaces give no empty part
+            sNames = Name.ToLower().Trim().Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
             sName = ""
             sChar = ""
 

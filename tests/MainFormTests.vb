@@ -36,6 +36,10 @@ Public Class MainFormTests
             oForm.txtName.Text = "Ana Maria Ruiz"
             oForm.btnCreate.PerformClick()
             Assert.Equal("Awesome Mango Root Beer", oForm.txtNewName.Text)
+
+            oForm.txtName.Text = "Ana  Maria Ruiz"
+            oForm.btnCreate.PerformClick()
+            Assert.Equal("Awesome Mango Root Beer", oForm.txtNewName.Text)
             Assert.Empty(oWarnings.Texts)
 
             oForm.txtName.Text = ""
