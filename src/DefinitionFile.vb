@@ -71,7 +71,7 @@ Public Class DefinitionFile
             Return True
         Catch ex As Exception
             If fs IsNot Nothing Then fs.Close()
-            MessageBox.Show(String.Format("{0}", ex.Message), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning, _
+            MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning, _
                             MessageBoxDefaultButton.Button1, 0)
             Return False
         End Try
